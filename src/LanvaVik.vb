@@ -129,8 +129,8 @@ Public Class LanvaVik
 
             ' Matches subkey paths containing "Connection" but skips "Connections" and
             ' "SharedAccessConnection", so only per-connection keys are opened and compared by
-            ' name.
-            If myString.Contains("Connection") And (Not myString.Contains("Connections")) And (Not myString.Contains("SharedAccessConnection")) Then
+            ' name. Registry names ignore case, so these tests do too.
+            If myString.IndexOf("Connection", StringComparison.OrdinalIgnoreCase) >= 0 And (Not myString.IndexOf("Connections", StringComparison.OrdinalIgnoreCase) >= 0) And (Not myString.IndexOf("SharedAccessConnection", StringComparison.OrdinalIgnoreCase) >= 0) Then
                 connKey = Nothing
 
                 Try
