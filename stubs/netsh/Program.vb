@@ -34,7 +34,7 @@ Module Program
         Select Case command
             Case "interface ip show config"
                 If rest.Length = 0 Then
-                    For Each connectionName As String In ConnectionNames()
+                    For Each connectionName As String In Connections().Keys
                         ShowConfig(connectionName)
                     Next
                     Return
@@ -139,10 +139,6 @@ Module Program
             Next
         End Using
         Return found
-    End Function
-
-    Private Function ConnectionNames() As IEnumerable(Of String)
-        Return Connections().Keys
     End Function
 
     Private Function OpenInterface(ByVal connectionName As String) As RegistryKey
