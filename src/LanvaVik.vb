@@ -95,6 +95,8 @@ Public Class LanvaVik
 
     Private Function ReadNetwork()
         Dim BaseKey As String = "System\CurrentControlSet\Control\Network"
+        ' A connection whose key is not found leaves no ID, so no metric goes to the previous one.
+        Label_NetID.Text = ""
         GetMyStrings(BaseKey)
         Return Nothing
     End Function
@@ -123,6 +125,7 @@ Public Class LanvaVik
         Dim connKey As RegistryKey
         Dim rootKey As RegistryKey = Registry.LocalMachine.OpenSubKey(keyLocation)
         subKeys = rootKey.GetSubKeyNames()
+        rootKey.Close()
         allStrings = allStrings & GetMyKeys(keyLocation)
         For MyIndex = 0 To subKeys.Length - 1 'loop through each subkey within BaseKey
             myString = keyLocation & "\" & subKeys(MyIndex)
@@ -167,13 +170,21 @@ Public Class LanvaVik
                         MessageBox.Show("Error reading ID")
                     End Try
                 End If
+                Try
+                    connKey.Close()
+                Catch ex As Exception
+
+                End Try
             End If
 
 
             allStrings = allStrings & myString & vbNewLine 'write out all same-level subkey names
 
             'network regkey DIGs deeper using recursive call to itself 
-            If Registry.LocalMachine.OpenSubKey(myString).SubKeyCount > 0 Then
+            Dim subKey As RegistryKey = Registry.LocalMachine.OpenSubKey(myString)
+            Dim subKeyCount As Integer = subKey.SubKeyCount
+            subKey.Close()
+            If subKeyCount > 0 Then
                 allStrings = allStrings & GetMyStrings(myString)
             End If
         Next
@@ -262,6 +273,7 @@ Public Class LanvaVik
             ' redirected output pipe fills.
             Output = p.StandardOutput.ReadToEnd
             p.WaitForExit()
+            p.Dispose()
             TextBox_Output.Text = Output
         Else
             TextBox_Output.Clear()
@@ -296,6 +308,7 @@ Public Class LanvaVik
         p.Start()
         Output = p.StandardOutput.ReadToEnd
         p.WaitForExit()
+        p.Dispose()
         TextBox_Output.Text = Output
         ButtonsEnable()
     End Sub
@@ -375,6 +388,7 @@ Public Class LanvaVik
             p.StartInfo.Arguments = DNSArguments
             p.Start()
             p.WaitForExit()
+            p.Dispose()
             ' One-second pause on the UI thread after both commands exit, before returning.
             System.Threading.Thread.Sleep(1000)
         Else
@@ -434,6 +448,7 @@ Public Class LanvaVik
             p.StartInfo.Arguments = DNSArguments
             p.Start()
             p.WaitForExit()
+            p.Dispose()
         Else
             TextBox_Output.Clear()
             TextBox_Output.Text = "Please select a network connection and profile."
@@ -553,7 +568,7 @@ Public Class LanvaVik
         ' then no metric is written.
         If Label_NetID.Text <> "" Then
 
-            If OS_Check() = 6000 Then
+            If OS_Check() >= 6000 Then
                 Dim CommandLine As String
                 Dim testString As String
 
@@ -608,6 +623,7 @@ Public Class LanvaVik
 
         ListBox_Networks.Items.Clear()
         ListBox_Devices.Items.Clear()
+        Label_NetID.Text = ""
         ' The tray menu is rebuilt together with both lists, so its entries follow the same
         ' connections.
         LanvaVik_Tray.ContextMenuStrip1.Items.Clear()

@@ -98,9 +98,9 @@ Public Class NetshTests
     End Sub
 
     <Fact>
-    Public Sub Build6000SetsTheMetricThroughNetsh()
+    Public Sub BeforeVistaTheMetricGoesToTheSelectedConnectionsKeyOnly()
         Using version = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows NT\CurrentVersion")
-            version.SetValue("CurrentBuildNumber", "6000")
+            version.SetValue("CurrentBuildNumber", "2600")
         End Using
         Try
             Dim form = StartForm()
@@ -110,6 +110,13 @@ Public Class NetshTests
             form.Button_LoadProfile.PerformClick()
 
             AssertShows(form.TextBox_Output.Text, "InterfaceMetric:", "30")
+            form.Button_ReReadNetworks.PerformClick()
+            form.ComboBox_InterfaceMetric.Text = "40"
+            form.Button_LoadProfile.PerformClick()
+            form.ListBox_Networks.SelectedIndex = 0
+            Using settings = SelectedInterfaceKey(form)
+                Assert.Equal(30, settings.GetValue("InterfaceMetric"))
+            End Using
         Finally
             Using version = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows NT\CurrentVersion")
                 version.SetValue("CurrentBuildNumber", "7601")

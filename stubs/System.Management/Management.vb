@@ -57,7 +57,7 @@ Namespace System.Management
         Private Const NetworkClassKey As String = "System\CurrentControlSet\Control\Network\{4D36E972-E325-11CE-BFC1-08002BE10318}"
         Private Const InterfacesKey As String = "System\CurrentControlSet\Services\Tcpip\Parameters\Interfaces"
 
-        ' 7601 sets the metric through the registry; a user may set another build, such as 6000.
+        ' 7601 sets the metric through netsh; a user may set another build, such as 2600 or 6000.
         Public Sub KeepBuildNumber()
             Using version As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows NT\CurrentVersion")
                 If version.GetValue("CurrentBuildNumber") Is Nothing Then version.SetValue("CurrentBuildNumber", "7601")
