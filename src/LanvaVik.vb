@@ -82,15 +82,9 @@ Public Class LanvaVik
     End Function
 
     Public Function GetWorkingDirectory()
-        Dim tempVar1 As String = Nothing
-        Dim tempVar2 As String = Nothing
-        Dim tempVar3 As String = Nothing
         ' The trailing backslash is required, because callers append profile file names straight
         ' onto this path.
-        tempVar1 = Environ("AppData")
-        tempVar2 = "\LanreRio Software\LanreRio NetSet\"
-        tempVar3 = tempVar1 & tempVar2
-        Return tempVar3
+        Return Environ("AppData") & "\LanreRio Software\LanreRio NetSet\"
     End Function
 
     Private Function ReadNetwork()
