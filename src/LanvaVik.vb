@@ -150,16 +150,15 @@ Public Class LanvaVik
                 ' returned listing.
                 If strNetConnName = ListBox_Networks.SelectedItem Then
                     Try
-                        Dim tempString As String = Nothing
-                        tempString = connKey.ToString
+                        Dim keyName As String = connKey.ToString
                         ' The ID is cut out of the full key name by fixed offsets. The first 99
                         ' characters are dropped, the next 38 are kept, and the 11 after those are
                         ' removed. The result is original characters 99 to 136 plus anything from
                         ' 148 on. A key name shorter than 148 characters throws and shows "Error
                         ' reading ID".
-                        tempString = tempString.Remove(0, 99)
-                        tempString = tempString.Remove(38, 11)
-                        Label_NetID.Text = tempString
+                        keyName = keyName.Remove(0, 99)
+                        keyName = keyName.Remove(38, 11)
+                        Label_NetID.Text = keyName
                     Catch ex As Exception
                         MessageBox.Show("Error reading ID")
                     End Try
@@ -564,12 +563,12 @@ Public Class LanvaVik
 
             If OS_Check() >= 6000 Then
                 Dim CommandLine As String
-                Dim testString As String
+                Dim connectionName As String
 
-                testString = ListBox_Networks.SelectedItem
+                connectionName = ListBox_Networks.SelectedItem
                 Dim MetricValue As String = ComboBox_InterfaceMetric.Text
 
-                CommandLine = "netsh interface ip set interface """ & Replace(testString, """", "") & """ metric=" & MetricValue
+                CommandLine = "netsh interface ip set interface """ & Replace(connectionName, """", "") & """ metric=" & MetricValue
 
                 ' Shell returns without waiting for netsh.
                 Shell(CommandLine, AppWinStyle.Hide)
