@@ -181,7 +181,7 @@ Public Class LanvaVik
                 allStrings = allStrings & GetMyStrings(myString)
             End If
         Next
-        Return allStrings.ToString 'Return all the subkey names found within 
+        Return allStrings 'Return all the subkey names found within 
     End Function
 
     Private Sub ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -226,7 +226,7 @@ Public Class LanvaVik
 
         End Try
 
-        Return myKeys.ToString 'Return all the value names found within  current key 
+        Return myKeys 'Return all the value names found within  current key 
     End Function
 
     Private Sub Button_Info_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Info.Click
